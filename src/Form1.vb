@@ -55,6 +55,7 @@ Public Class Form1
                 Dim errorResponse As System.Net.HttpWebResponse = ex.Response
                 Call System.Windows.Forms.MessageBox.Show("リクエストの送信に失敗しました。(" & errorResponse.StatusCode & " " + errorResponse.StatusDescription + ")", "エラー", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
+                errorResponse.Close()
             Else
                 Call System.Windows.Forms.MessageBox.Show(ex.Message)
             End If
