@@ -3,8 +3,7 @@ Public Class Form1
     Private Sub PrintButton_Click(sender As System.Object, e As System.EventArgs) Handles PrintButton.Click
         Dim archiveFilePath As String = Application.StartupPath + "\Sample.spfmtz"
         ' A local path turns into a file URL, with backslashes as "/" and spaces as %20.
-        Dim uri As System.Uri = New System.Uri(archiveFilePath)
-        Dim archiveFileUrl As String = uri.AbsoluteUri
+        Dim archiveFileUrl As String = New System.Uri(archiveFilePath).AbsoluteUri
 
         Dim requestUrl As String = "http://localhost:8080/Format/Print"
         requestUrl &= ("?__format_archive_url=" & System.Uri.EscapeDataString(archiveFileUrl))
